@@ -55,6 +55,15 @@
           
        }
 
+       function viewSecurityGroupMembership() {
+           //Only post back when a Security Group is selected
+           if (document.getElementById('SearchResultsListBox').selectedIndex >= 0) {
+               return true;
+           }
+           alert('Please select a Security Group to view its members.');
+           return false;
+       }
+
     </script>
 </telerik:RadCodeBlock>
 </head>
