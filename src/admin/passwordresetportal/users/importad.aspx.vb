@@ -33,6 +33,8 @@ Public Class admin_passwordresetportal_users_importad
     Protected WithEvents form1 As HtmlControls.HtmlForm
 
     Private Const NothingSelected As String = "Status: Please select an entry first."
+    'The directory's user accounts that also meet the condition in {0}
+    Private Const UserFilter As String = "(&(objectCategory=person)(objectClass=user){0})"
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         If Not IsPostBack Then
@@ -52,7 +54,7 @@ Public Class admin_passwordresetportal_users_importad
             Return
         End If
         Dim match = String.Format("(|(sAMAccountName=*{0}*)(displayName=*{0}*))", FilterValue(text))
-        Dim filter = "(&(objectCategory=person)(objectClass=user)" & match & ")"
+        Dim filter = String.Format(UserFilter, match)
         If SearchForRadioButton.SelectedValue = "Security Group" Then
             filter = "(&(objectCategory=group)(groupType:1.2.840.113556.1.4.803:=2147483648)" & match & ")"
         End If
@@ -88,7 +90,7 @@ Public Class admin_passwordresetportal_users_importad
         End If
         Dim entry = group.Value.Split("|"c)
         Try
-            Dim members = FindInDirectory(entry(0), "(&(objectCategory=person)(objectClass=user)(memberOf=" & FilterValue(entry(1)) & "))")
+            Dim members = FindInDirectory(entry(0), String.Format(UserFilter, "(memberOf=" & FilterValue(entry(1)) & ")"))
             StatusLabel.Text = "Status: Members of " & Server.HtmlEncode(group.Text & ": " & String.Join(", ", members.Cast(Of SearchResult)().Select(AddressOf EntryText).OrderBy(Function(name) name)))
         Catch ex As Exception
             StatusLabel.Text = DirectoryError(entry(0), ex)
@@ -108,7 +110,7 @@ Public Class admin_passwordresetportal_users_importad
             Dim entry = item.Value.Split("|"c)
             Dim found As SearchResultCollection
             Try
-                found = FindInDirectory(entry(0), String.Format("(&(objectCategory=person)(objectClass=user)(|(distinguishedName={0})(memberOf={0})))", FilterValue(entry(1))))
+                found = FindInDirectory(entry(0), String.Format(UserFilter, String.Format("(|(distinguishedName={0})(memberOf={0}))", FilterValue(entry(1)))))
             Catch ex As Exception
                 StatusLabel.Text = DirectoryError(entry(0), ex)
                 Return
