@@ -154,8 +154,17 @@ Public Class admin_passwordresetportal_users_importad
     'The domain's connection string holds its LDAP path and the service account to search with
     Private Shared Function FindInDirectory(ByVal domain As String, ByVal filter As String) As SearchResultCollection
         Dim settings As New DbConnectionStringBuilder() With {.ConnectionString = ConfigurationManager.ConnectionStrings(domain).ConnectionString}
-        Dim root As New DirectoryEntry(CStr(settings("Path")), CStr(settings("User ID")), CStr(settings("Password")))
-        Return New DirectorySearcher(root, filter, {"sAMAccountName", "displayName", "mail", "distinguishedName"}).FindAll()
+        Using root As New DirectoryEntry(CStr(settings("Path")), CStr(settings("User ID")), CStr(settings("Password"))),
+              searcher As New DirectorySearcher(root, filter, {"sAMAccountName", "displayName", "mail", "distinguishedName"})
+            Try
+                Return searcher.FindAll()
+            Finally
+                'Mono's searcher closes a bound connection's socket before it aborts the thread that reads from it, and the
+                'two race: the host crashes. Bound anonymously, the connection is closed after that thread has stopped.
+                Dim connection = GetType(DirectorySearcher).GetField("_conn", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(searcher)
+                If connection IsNot Nothing AndAlso connection.Connected Then connection.Bind("", "")
+            End Try
+        End Using
     End Function
 
     Private Shared Function Attribute(ByVal result As SearchResult, ByVal name As String) As String
