@@ -1,5 +1,5 @@
 ' Tests of the import page as site.sh serves it, with the directory stand-ins of stubs/: each
-' job is done as a browser does it, posting the page's form back with its view state.
+' of the page's tasks is done as a browser does it, posting the page's form back with its view state.
 Public Class ImportPageTests
     Private Const PageUrl As String = "http://127.0.0.1:8080/admin/passwordresetportal/users/importad.aspx"
     Private Shared ReadOnly UserListPath As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../src/App_Data/users.xml")
